@@ -170,6 +170,7 @@ Partial Class MainForm
         '
         Me.Panel2.BackgroundImage = CType(resources.GetObject("Panel2.BackgroundImage"), System.Drawing.Image)
         Me.Panel2.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.Panel2.Enabled = False
         Me.Panel2.Location = New System.Drawing.Point(148, 10)
         Me.Panel2.Name = "Panel2"
         Me.Panel2.Size = New System.Drawing.Size(128, 128)
