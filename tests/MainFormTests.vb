@@ -56,8 +56,7 @@ Public Class MainFormTests
         MakeFile(GameFile, 18242048, 17889573, "ABCDEF", 17889580, "A Folder Of 25 Characters")
         MakeFile(SettingsFile, 548160)
         Form.Orginal.Checked = True
-        Drop(Form.Panel1, GameFile)
-        Drop(Form.Panel2, SettingsFile)
+        DropBothFiles()
         Assert.Equal("Pes2012.exe Get ! - Setting.exe Get !", Form.lblFileGet.Text)
         Assert.Equal(SettingsFile, Form.lbl_Setting.Text)
         Assert.Equal("ABCDEF", Form.txtMainName.Text)
@@ -69,8 +68,7 @@ Public Class MainFormTests
         MakeFile(GameFile, 64)
         MakeFile(SettingsFile, 64)
         Form.btn_NoneChange.Checked = True
-        Drop(Form.Panel1, GameFile)
-        Drop(Form.Panel2, SettingsFile)
+        DropBothFiles()
         Assert.Equal("KONAMI", Form.txtMainName.Text)
         Assert.Equal("Pro Evolution Soccer 2012", Form.txtSubMainName.Text)
     End Sub
@@ -88,8 +86,7 @@ Public Class MainFormTests
         Put(Settings, 548117, "MyName")
         Put(Settings, 548124, "A Folder Of 25 Characters")
         Form.Orginal.Checked = True
-        Drop(Form.Panel1, GameFile)
-        Drop(Form.Panel2, SettingsFile)
+        DropBothFiles()
         Form.txtMainName.Text = "MyName"
         Form.txtSubMainName.Text = "A Folder Of 25 Characters"
         Form.cmd_Apply.PerformClick()
@@ -110,8 +107,7 @@ Public Class MainFormTests
         MakeFile(GameFile, 18242048)
         MakeFile(SettingsFile, 548160)
         Form.Orginal.Checked = True
-        Drop(Form.Panel1, GameFile)
-        Drop(Form.Panel2, SettingsFile)
+        DropBothFiles()
         Form.txtMainName.Text = "Short"
         Form.txtSubMainName.Text = "A Folder Of 25 Characters"
         AnswerMessage(DialogResult.OK)
@@ -126,8 +122,7 @@ Public Class MainFormTests
         File.WriteAllText(GameFile, String.Concat(Enumerable.Repeat("<" & DefaultPath & ">", 5)) & "tail")
         File.WriteAllText(SettingsFile, "head" & DefaultPath & "tail")
         Form.btn_NoneChange.Checked = True
-        Drop(Form.Panel1, GameFile)
-        Drop(Form.Panel2, SettingsFile)
+        DropBothFiles()
         Form.txtMainName.Text = "MyName"
         Form.txtSubMainName.Text = "A Folder Of 25 Characters"
         Form.cmd_Apply.PerformClick()
@@ -145,8 +140,7 @@ Public Class MainFormTests
         File.WriteAllText(GameFile & ".backup", "older")
         Form.btn_NoneChange.Checked = True
         Form.backup.Checked = True
-        Drop(Form.Panel1, GameFile)
-        Drop(Form.Panel2, SettingsFile)
+        DropBothFiles()
         Form.txtMainName.Text = "MyName"
         Form.cmd_Apply.PerformClick()
         Assert.Equal(Game, File.ReadAllText(GameFile & ".backup"))
@@ -205,6 +199,11 @@ Public Class MainFormTests
         If Not Target.Enabled Then Return
         Raise(Target, "OnDragEnter", e)
         If e.Effect = DragDropEffects.Copy Then Raise(Target, "OnDragDrop", e)
+    End Sub
+
+    Private Sub DropBothFiles()
+        Drop(Form.Panel1, GameFile)
+        Drop(Form.Panel2, SettingsFile)
     End Sub
 
     Private Shared Sub Raise(Target As Control, Method As String, e As EventArgs)
