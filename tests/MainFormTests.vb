@@ -49,6 +49,9 @@ Public Class MainFormTests
         Assert.Equal("Pes2012.exe Get !", Form.lblFileGet.Text)
         Assert.Equal(GameFile, Form.lblPes12_Exe.Text)
         Assert.True(Form.Panel2.Enabled)
+        ' Another file dropped later leaves the accepted one in place.
+        Drop(Form.Panel1, Path.Combine(Folder, "other.exe"))
+        Assert.Equal(GameFile, Form.lblPes12_Exe.Text)
     End Sub
 
     <Fact>
@@ -58,6 +61,8 @@ Public Class MainFormTests
         Form.Orginal.Checked = True
         DropBothFiles()
         Assert.Equal("Pes2012.exe Get ! - Setting.exe Get !", Form.lblFileGet.Text)
+        Assert.Equal(SettingsFile, Form.lbl_Setting.Text)
+        Drop(Form.Panel2, Path.Combine(Folder, "other.exe"))
         Assert.Equal(SettingsFile, Form.lbl_Setting.Text)
         Assert.Equal("ABCDEF", Form.txtMainName.Text)
         Assert.Equal("A Folder Of 25 Characters", Form.txtSubMainName.Text)
@@ -115,6 +120,15 @@ Public Class MainFormTests
         Assert.Single(Captions)
         Assert.True(File.ReadAllBytes(GameFile).All(Function(b) b = 0))
         Assert.True(File.ReadAllBytes(SettingsFile).All(Function(b) b = 0))
+        ' None Change mode refuses them the same way.
+        File.WriteAllText(GameFile, DefaultPath)
+        Form.btn_NoneChange.Checked = True
+        Form.txtMainName.Text = "Short"
+        Form.txtSubMainName.Text = "A Folder Of 25 Characters"
+        AnswerMessage(DialogResult.OK)
+        Form.cmd_Apply.PerformClick()
+        Assert.Equal(2, Captions.Count)
+        Assert.Equal(DefaultPath, File.ReadAllText(GameFile))
     End Sub
 
     <Fact>
@@ -130,6 +144,12 @@ Public Class MainFormTests
         Assert.Equal(String.Concat(Enumerable.Repeat("<" & NewPath & ">", 5)) & "tail", File.ReadAllText(GameFile))
         Assert.Equal("head" & NewPath & "tail", File.ReadAllText(SettingsFile))
         Assert.Equal("Save Successfull For None Data Change", Form.NotifyIcon1.BalloonTipText)
+        ' A game file with fewer copies has each of them replaced, and the settings file still is.
+        File.WriteAllText(GameFile, "<" & DefaultPath & ">")
+        File.WriteAllText(SettingsFile, DefaultPath)
+        Form.cmd_Apply.PerformClick()
+        Assert.Equal("<" & NewPath & ">", File.ReadAllText(GameFile))
+        Assert.Equal(NewPath, File.ReadAllText(SettingsFile))
     End Sub
 
     <Fact>
